@@ -1,0 +1,3 @@
+Partial Class LocationSensor
+  Public theCoords As CoordDisplay
+End Class
