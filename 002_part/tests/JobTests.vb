@@ -10,6 +10,7 @@ Public Class ProgramRun
   Public Sub New()
     MainThread.CurrentCulture = CultureInfo.InvariantCulture
     MainThread.SetApartmentState(ApartmentState.STA)
+    MainThread.IsBackground = True
     MainThread.Start()
     Dim deadline As Date = Now.AddSeconds(30)
     Do While Sensor Is Nothing OrElse Not Sensor.IsHandleCreated OrElse MapWindow Is Nothing
