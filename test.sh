@@ -8,6 +8,6 @@ if ! dpkg -s $packages > /dev/null 2>&1; then
   $sudo apt-get update
   $sudo env DEBIAN_FRONTEND=noninteractive apt-get install -y $packages
 fi
-dotnet build 002_part/tests/Tests.vbproj -c Release
+dotnet build tests/Tests.vbproj -c Release
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-xvfb-run -a mono "$runner" 002_part/tests/bin/Release/net48/Tests.dll -parallel none -noshadow
+xvfb-run -a mono "$runner" tests/bin/Release/net48/Tests.dll -parallel none -noshadow
