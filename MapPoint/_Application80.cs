@@ -10,7 +10,7 @@ namespace MapPoint
     /// and can throw COMException when it is busy or has quit.
     /// </summary>
     [ComImport()]
-    [TypeLibType(((short)(4304)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("31851F81-AFE6-11D2-A3C9-00C04F72F340")]
     public interface _Application80
     {
@@ -117,10 +117,9 @@ namespace MapPoint
         [DispId(0x6000014)]
         string FullName
         {
-            // TypeLibFunc flag 64 marks this getter as hidden in the type library; it still works
-            // when called.
+            // FHidden hides this getter in the type library; it still works when called.
             [MethodImpl(MethodImplOptions.InternalCall)]
-            [TypeLibFunc(((short)(64)))]
+            [TypeLibFunc(TypeLibFuncFlags.FHidden)]
             [DispId(0x6000014)]
             [return: MarshalAs(UnmanagedType.BStr)]
             get;

@@ -5,13 +5,13 @@ namespace MapPoint
     
     
     /// <summary>
-    /// Dispatch-only event source (InterfaceType 2). PreserveSig keeps each handler's result out of
+    /// Dispatch-only event source. PreserveSig keeps each handler's result out of
     /// HRESULT translation, so an exception thrown by a handler is not reported back to the
     /// application.
     /// </summary>
     [ComImport()]
-    [InterfaceType(((short)(2)))]
-    [TypeLibType(((short)(4096)))]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
     [Guid("91848759-5033-4956-8E9C-B840F11C6045")]
     public interface _ApplicationEvents
     {

@@ -9,7 +9,7 @@ namespace MapPoint
     /// may leave them out and the listed value is sent.
     /// </summary>
     [ComImport()]
-    [TypeLibType(((short)(4288)))]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("52BEC548-B6B1-4434-9783-D44863E7AF3B")]
     public interface _Map
     {
@@ -35,18 +35,18 @@ namespace MapPoint
         void PrintOut([In()] [Optional()] [DefaultParameterValue("")] [MarshalAs(UnmanagedType.BStr)] string OutputFileName, [In()] [Optional()] [DefaultParameterValue("")] [MarshalAs(UnmanagedType.BStr)] string Title, [In()] [Optional()] [DefaultParameterValue(1)] int Copies, [In()] [Optional()] [DefaultParameterValue(MapPoint.GeoPrintArea.geoPrintMap)] MapPoint.GeoPrintArea PrintArea, [In()] [Optional()] [DefaultParameterValue(MapPoint.GeoPrintQuality.geoPrintQualityNormal)] MapPoint.GeoPrintQuality PrintQuality, [In()] [Optional()] [DefaultParameterValue(MapPoint.GeoPrintOrientation.geoPrintPortrait)] MapPoint.GeoPrintOrientation PrintOrientation, [In()] [Optional()] [DefaultParameterValue(false)] bool Collate, [In()] [Optional()] [DefaultParameterValue(false)] bool IncludeLegend, [In()] [Optional()] [DefaultParameterValue(false)] bool IncludeOverview, [In()] [Optional()] [DefaultParameterValue(false)] bool Faxable);
         
         /// <summary>
-        /// Hidden (flag 64). Returns a late-bound IDispatch, so the caller has to cast the result
+        /// Hidden in the type library. Returns a late-bound IDispatch, so the caller has to cast the result
         /// or use dynamic.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
-        [TypeLibFunc(((short)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [DispId(0x6020204)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object Find([In()] [MarshalAs(UnmanagedType.BStr)] string Name);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0x6020219)]
-        [TypeLibFunc(((short)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object ShowFindDialog80([In()] [Optional()] [DefaultParameterValue("")] [MarshalAs(UnmanagedType.BStr)] string Name, [In()] [Optional()] [DefaultParameterValue(MapPoint.GeoFindState.geoFindDefault)] MapPoint.GeoFindState FindState, [In()] [Optional()] [DefaultParameterValue(0)] int HWndParent);
         
@@ -56,7 +56,7 @@ namespace MapPoint
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0x6020205)]
-        [TypeLibFunc(((short)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [return: MarshalAs(UnmanagedType.Interface)]
         MapPoint.Location FindAddress([In()] [MarshalAs(UnmanagedType.BStr)] string Street, [In()] ref object[] AddressStrings);
         
@@ -87,7 +87,7 @@ namespace MapPoint
         double Distance([In()] [MarshalAs(UnmanagedType.Interface)] MapPoint.Location StartLocation, [In()] [MarshalAs(UnmanagedType.Interface)] MapPoint.Location EndLocation);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
-        [TypeLibFunc(((short)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [DispId(0x6020207)]
         void GoToLatLong([In()] double Latitude, [In()] double Longitude, [In()] [Optional()] [DefaultParameterValue(0D)] double Altitude);
         
