@@ -135,11 +135,9 @@ Partial Module MapPointUtilities
                         Case "GT"
                             strVal = ">"
                         Case Else
-                            Dim vVal
-                            vVal = dblLookUp(colValues, strWhat, 99.99)
                             ' An empty override such as "<Dd=>" falls back to the default format.
                             If strFormat = "" Then strFormat = strLookUp(colFormats, strWhat, "")
-                            strVal = Format(vVal, strFormat)
+                            strVal = Format(dblLookUp(colValues, strWhat, 99.99), strFormat)
                             'Replace "," with "." for viewing text map display of numbers
                             If blnForceDp Then strVal = Replace(strVal, ",", ".")
                     End Select
