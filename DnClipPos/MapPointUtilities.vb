@@ -7,7 +7,7 @@ Partial Module MapPointUtilities
     ''' Filled on the first CalcPos call from that map and reused for every later call.
     ''' </summary>
     Private pSphere As Double
-    Private p180Lat As Double
+    Private p90Lat As Double
     Private locNP As Location
     Private locP90W As Location
 
@@ -172,7 +172,7 @@ Partial Module MapPointUtilities
             locNP = objMap.GetLocation(90, 0, 0)
             locP90W = objMap.GetLocation(0, -90, 0)
             pSphere = objMap.Distance(locNP, objMap.GetLocation(-90, 0, 0))
-            p180Lat = pSphere / 2
+            p90Lat = pSphere / 2
         End If
 
         ' A distance of half of pSphere gives 0, and a quarter gives 45.
@@ -182,7 +182,7 @@ Partial Module MapPointUtilities
         ' Acos gives 0 to 180, so the sign is decided separately.
         dblLon = 180 * (Math.Acos(((Math.Cos(dblDist * 2 * Math.PI / (2 * pSphere))) - (Math.Sin(dblAng) * Math.Sin(dblAng))) / (Math.Cos(dblAng) * Math.Cos(dblAng)))) / Math.PI
         ' Lying within a quarter circle of (0, -90) means the point is in the western hemisphere.
-        If objMap.Distance(locP90W, locX) < p180Lat Then dblLon = -dblLon
+        If objMap.Distance(locP90W, locX) < p90Lat Then dblLon = -dblLon
     End Sub
 
 End Module
